@@ -1,0 +1,8 @@
+namespace VIDEOEDITLib
+{
+    using System.Diagnostics.CodeAnalysis;
+    using System.Runtime.InteropServices;
+
+    [ComVisible(false)]
+    public delegate void _DVideoEditEvents_CompleteEventHandler();
+}

@@ -1,0 +1,7 @@
+namespace Cysaren.Shell
+{
+  public class CheckStateChangedEventArgs : ItemCheckStateChangedEventArgs<ShellListItem>
+  {
+    public CheckStateChangedEventArgs(ShellListItem item, CheckState oldCheckState) : base(item, oldCheckState) { }
+  }
+}

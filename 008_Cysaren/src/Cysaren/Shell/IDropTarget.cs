@@ -1,0 +1,11 @@
+namespace Cysaren.Shell
+{
+	#region IDropTarget
+
+	public interface IDropTarget
+	{
+        bool IsDropTarget{ set; }
+	}
+
+	#endregion
+}

@@ -1,0 +1,5 @@
+namespace Levels {
+	internal enum Level : int {
+		First = 1
+	}
+}

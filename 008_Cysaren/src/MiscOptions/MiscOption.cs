@@ -1,0 +1,7 @@
+namespace MiscOptions
+{
+	internal enum MiscOption : int
+	{
+		OptionEight = 8,
+	}
+}

@@ -1,0 +1,6 @@
+namespace Ports {
+	internal enum Port : int {
+		Primary = 1,
+		Secondary = 2
+	}
+}

@@ -1,0 +1,8 @@
+namespace Steps {
+	internal enum Step : int {
+		First = 0,
+		Second = 1,
+		Third = 2,
+		Fourth = 3
+	}
+}

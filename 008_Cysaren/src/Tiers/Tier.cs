@@ -1,0 +1,6 @@
+namespace Tiers {
+	internal enum Tier : int {
+		Free = 1,
+		Paid = 2
+	}
+}

@@ -1,0 +1,6 @@
+namespace Toggles {
+	internal enum Toggle : int {
+		Disabled = 0,
+		Enabled = 1
+	}
+}
