@@ -136,8 +136,8 @@ Public Class UserControlExplorer
             ' clicked item fires CheckedChanged, which switches the view.
             For Each menu In Me.btnDetails.DropDownItems
                 menu.Checked = False
-                toolmenu.Checked = True
             Next
+            toolmenu.Checked = True
         End If
     End Sub
 

@@ -14,6 +14,9 @@ namespace VIDEOEDITLib
     [ClassInterface(ClassInterfaceType.None)]
     public class VideoEditClass : _DVideoEdit, VideoEdit, _DVideoEditEvents_Event
     {
+        public virtual extern event _DVideoEditEvents_CompleteEventHandler Complete;
+        public virtual extern event _DVideoEditEvents_ProcessingEventHandler Processing;
+        public virtual extern event _DVideoEditEvents_MPEGStatusChangedEventHandler MPEGStatusChanged;
         [DispId(0x18)]
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         public virtual extern bool Save([In, MarshalAs(UnmanagedType.BStr)] string strFileName);

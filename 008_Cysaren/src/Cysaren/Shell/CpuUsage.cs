@@ -70,8 +70,7 @@ namespace Cysaren.Shell
 				// calculate only if time elapsed (cache)
 				if ((DateTime.Now - refreshTime).TotalMilliseconds > UPDATE_INTERVALL)
 				{
-					// process not first run
-					if (refreshTime != DateTime.MinValue)
+					// every run samples: a process seen for the first time is only recorded, later runs compute
 					{
 						FileFindData processInfo = new FileFindData();
 						ProcessTimes times = new ProcessTimes();

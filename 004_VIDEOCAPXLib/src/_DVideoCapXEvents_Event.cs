@@ -1,0 +1,10 @@
+namespace VIDEOCAPXLib
+{
+    using System.Runtime.InteropServices;
+
+    [ComVisible(false)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    public interface _DVideoCapXEvents_Event
+    {
+    }
+}

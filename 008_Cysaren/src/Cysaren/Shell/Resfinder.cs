@@ -1,0 +1,7 @@
+namespace Cysaren.Shell
+{
+	/// <summary>Anchors the ToolboxBitmap resources of this assembly.</summary>
+	internal class Resfinder
+	{
+	}
+}

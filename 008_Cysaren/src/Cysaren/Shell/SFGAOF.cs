@@ -1,0 +1,13 @@
+namespace Cysaren.Shell
+{
+	using System;
+
+	#region SFGAOF
+
+	[Flags]
+	public enum SFGAOF : uint
+	{
+	}
+
+	#endregion
+}

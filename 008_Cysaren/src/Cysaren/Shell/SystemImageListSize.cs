@@ -1,0 +1,7 @@
+namespace Cysaren.Shell
+{
+	public enum SystemImageListSize
+	{
+		SmallIcons = 1,
+	}
+}

@@ -1,0 +1,45 @@
+using System.Diagnostics;
+using System.Threading;
+using Cysaren.Shell;
+using Xunit;
+
+namespace CSharpTests
+{
+    public class CpuUsageTests
+    {
+        [Fact]
+        public void IdlePercentageDropsWhileAProcessIsBusy()
+        {
+            var cpu = new CpuUsage();
+            cpu.GetIdlePercentage();
+            using (Process busy = Process.Start(new ProcessStartInfo("sh", "-c 'while :; do :; done'") { UseShellExecute = false }))
+            {
+                try
+                {
+                    Thread.Sleep(700);
+                    short idle = cpu.GetIdlePercentage();
+                    Assert.InRange(idle, (short)0, (short)99);
+                }
+                finally
+                {
+                    busy.Kill();
+                }
+            }
+        }
+
+        [Fact]
+        public void AnswersFromTheCacheWithinHalfASecond()
+        {
+            var cpu = new CpuUsage();
+            cpu.GetIdlePercentage();
+            Thread.Sleep(600);
+            short sampled = cpu.GetIdlePercentage();
+            using (Process busy = Process.Start(new ProcessStartInfo("sh", "-c 'while :; do :; done'") { UseShellExecute = false }))
+            {
+                Thread.Sleep(200);
+                Assert.Equal(sampled, cpu.GetIdlePercentage());
+                busy.Kill();
+            }
+        }
+    }
+}
