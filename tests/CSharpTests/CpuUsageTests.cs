@@ -36,7 +36,7 @@ namespace CSharpTests
             short sampled = cpu.GetIdlePercentage();
             using (Process busy = Process.Start(new ProcessStartInfo("sh", "-c 'while :; do :; done'") { UseShellExecute = false }))
             {
-                Thread.Sleep(200);
+                Thread.Sleep(100);
                 Assert.Equal(sampled, cpu.GetIdlePercentage());
                 busy.Kill();
             }

@@ -82,8 +82,12 @@ namespace Cysaren.Shell
     /// <summary>Draws the folders indented by their depth; the edit part is left to the overlay text box.</summary>
     protected override void OnDrawItem(DrawItemEventArgs e)
     {
+      if(e.Index < 0 || (e.State & DrawItemState.ComboBoxEdit) != 0)
+      {
+        e.Graphics.FillRectangle(SystemBrushes.Window, e.Bounds);
+        return;
+      }
       e.DrawBackground();
-      if(e.Index < 0 || (e.State & DrawItemState.ComboBoxEdit) != 0) return;
       var folder = (ItemIdList) Items[e.Index];
       var bounds = new Rectangle(e.Bounds.X + 10 * (folder.GetChain().Count - 1), e.Bounds.Y, e.Bounds.Width, e.Bounds.Height);
       TextRenderer.DrawText(e.Graphics, folder.DisplayName, e.Font, bounds, e.ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter);
