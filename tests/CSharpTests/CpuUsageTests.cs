@@ -11,11 +11,12 @@ namespace CSharpTests
         public void IdlePercentageDropsWhileAProcessIsBusy()
         {
             var cpu = new CpuUsage();
-            cpu.GetIdlePercentage();
             using (Process busy = Process.Start(new ProcessStartInfo("sh", "-c 'while :; do :; done'") { UseShellExecute = false }))
             {
                 try
                 {
+                    // the busy process must be in the first sample: a process seen first is only recorded
+                    cpu.GetIdlePercentage();
                     Thread.Sleep(700);
                     short idle = cpu.GetIdlePercentage();
                     Assert.InRange(idle, (short)0, (short)99);
