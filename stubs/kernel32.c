@@ -132,18 +132,21 @@ void *OpenProcess(uint32_t access, int inherit, uint32_t pid)
 int GetProcessTimes(void *handle, FILETIME *creation, FILETIME *exit_time, FILETIME *kernel, FILETIME *user)
 {
     Handle *h = handle;
-    unsigned long long stat[20], boot = 0;
+    static unsigned long long boot; /* the boot time, read from /proc/stat once */
+    unsigned long long stat[20];
     memset(creation, 0, sizeof *creation);
     memset(exit_time, 0, sizeof *exit_time);
     memset(kernel, 0, sizeof *kernel);
     memset(user, 0, sizeof *user);
     if (!h || h == INVALID_HANDLE_VALUE || h->kind != PROCESS || !read_stat(h->pid, stat)) return 0;
     unsigned long long hz = (unsigned long long)sysconf(_SC_CLK_TCK);
-    char line[256];
-    FILE *f = fopen("/proc/stat", "r");
-    while (f && fgets(line, sizeof line, f))
-        if (sscanf(line, "btime %llu", &boot) == 1) break;
-    if (f) fclose(f);
+    if (boot == 0) {
+        char line[256];
+        FILE *f = fopen("/proc/stat", "r");
+        while (f && fgets(line, sizeof line, f))
+            if (sscanf(line, "btime %llu", &boot) == 1) break;
+        if (f) fclose(f);
+    }
     to_filetime(stat[11] * TICKS_PER_SECOND / hz, user);   /* utime, field 14 */
     to_filetime(stat[12] * TICKS_PER_SECOND / hz, kernel); /* stime, field 15 */
     to_filetime((boot + UNIX_EPOCH_AS_FILETIME) * TICKS_PER_SECOND + stat[19] * TICKS_PER_SECOND / hz, creation); /* starttime, field 22 */

@@ -22,12 +22,13 @@ namespace Cysaren.Shell
 
     public bool CanGoForward { get { return m_Position < m_History.Count - 1; } }
 
-    internal void Register(IShellControl p_Control)
+    /// <summary>Moves a control from its old connector to the new one (either may be null); returns the new one.</summary>
+    internal static ShellControlConnector Reconnect(IShellControl p_Control, ShellControlConnector p_Old, ShellControlConnector p_New)
     {
-      if(!m_Controls.Contains(p_Control)) m_Controls.Add(p_Control);
+      if(p_Old != null) p_Old.m_Controls.Remove(p_Control);
+      if(p_New != null && !p_New.m_Controls.Contains(p_Control)) p_New.m_Controls.Add(p_Control);
+      return p_New;
     }
-
-    internal void Unregister(IShellControl p_Control) { m_Controls.Remove(p_Control); }
 
     /// <summary>A control has navigated to a folder: record it and show it in the other controls.</summary>
     internal void Navigate(IShellControl p_Source, ItemIdList p_Folder)

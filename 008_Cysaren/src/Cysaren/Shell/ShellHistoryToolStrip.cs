@@ -32,9 +32,7 @@ namespace Cysaren.Shell
       get { return m_Connector; }
       set
       {
-        if(m_Connector != null) m_Connector.Unregister(this);
-        m_Connector = value;
-        if(m_Connector != null) m_Connector.Register(this);
+        m_Connector = ShellControlConnector.Reconnect(this, m_Connector, value);
         UpdateButtons();
       }
     }
