@@ -152,6 +152,10 @@ Public Class UserControlExplorer
         ' Unchecking an item also raises CheckedChanged; only the item being checked may change
         ' the view.
         If ts.Checked = False Then Exit Sub
+        ' The other items are unchecked, so a later ChangeView back to one of them checks it anew.
+        For Each menu As ToolStripMenuItem In Me.btnDetails.DropDownItems
+            If menu IsNot ts Then menu.Checked = False
+        Next
         Select Case ts.Name
             Case "viewMini"
                 ' Thumbnails only sets the thumbnail flag; View stays as it was.

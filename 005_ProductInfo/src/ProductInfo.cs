@@ -388,7 +388,7 @@ namespace ProductInfo
         public bool ReadRegistrySettingToCurrentUser(string regKey, ref object value)
         {
             RegistryKey oSubKey;
-            string strSubKey = @"SOFTWARE\RENBENIA Sports Software Inc.\STEVA Hockey DVD";
+            string strSubKey = @"SOFTWARE\RENBENIA Sports Software Inc.\RENBENIA Volleyball DVD";
             try
             {
                 oSubKey = Registry.CurrentUser.OpenSubKey(strSubKey);

@@ -18,17 +18,23 @@ Public Class MainForm
         ' the process keeps running unseen.
         Me.Hide()
         Dim restartRequired As Boolean = False
-        ' startServiceIfRunning is called only at the end of the full path, so every early Close
-        ' below returns without it.
+        ' The service stopped here is started again at the end, and before a failed uninstall or
+        ' install closes setup.
         stopServiceIfRunning()
 
-        ' Any positive result from either search ends setup silently, while zero lets it continue.
+        ' A positive result from the version check ends setup silently, while zero lets it continue.
         If SearchForPreviousVersion() > 0 Then
             Me.Close()
             Exit Sub
         End If
 
-        If SearchAndRemovePreviousVersion() > 0 Then
+        ' As with the installer below, 3010 and 1641 mean the uninstall succeeded and a restart is
+        ' needed; any other positive result ends setup.
+        Dim iRemove As Int32 = SearchAndRemovePreviousVersion()
+        If iRemove = 3010 Or iRemove = 1641 Then
+            restartRequired = True
+        ElseIf iRemove > 0 Then
+            startServiceIfRunning()
             Me.Close()
             Exit Sub
         End If
@@ -40,6 +46,7 @@ Public Class MainForm
             If iRet = 3010 Or iRet = 1641 Then
                 restartRequired = True
             Else
+                startServiceIfRunning()
                 Me.Close()
                 Exit Sub
             End If
@@ -167,7 +174,9 @@ Public Class MainForm
                                 Select Case build
                                     Case Is > 5721
                                         Return True
-                                    Case Is <= 5721
+                                    Case Is < 5721
+                                        Return False
+                                    Case 5721
                                         Select Case subbuild
                                             Case Is >= 5146
                                                 Return True

@@ -83,9 +83,10 @@ Module Module1
         Try
             If Not IsNothing(scc) Then
                 If scc.Status = ServiceProcess.ServiceControllerStatus.Running Or scc.Status = ServiceProcess.ServiceControllerStatus.StartPending Then
-                    ' Stop only sends the request; this method does not wait for the Stopped
-                    ' state.
+                    ' Stop only sends the request; the wait keeps the install from starting
+                    ' while the service still holds its files.
                     scc.Stop()
+                    scc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(30))
 
                 End If
             End If
@@ -168,6 +169,8 @@ Module Module1
                 ' For an MSI entry the key name is the product code, so "...\Uninstall\{GUID}"
                 ' gives "{GUID}" and the arguments " /x{GUID} -qr".
                 subkey = rk0.Name.Substring(rk0.Name.LastIndexOf("\") + 1)
+                rk0.Close()
+                rk.Close()
                 Dim p As System.Diagnostics.Process
                 Dim startInfo As New ProcessStartInfo
 
@@ -184,7 +187,9 @@ Module Module1
                 Return p.ExitCode
 
             End If
+            rk0.Close()
         Next len
+        rk.Close()
         ' 0 means no previous version was found.
         Return 0
     End Function

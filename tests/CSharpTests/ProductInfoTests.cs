@@ -11,7 +11,7 @@ namespace CSharpTests
 {
     public class ProductInfoTests
     {
-        private const string Key = @"SOFTWARE\RENBENIA Sports Software Inc.\STEVA Hockey DVD";
+        private const string Key = @"SOFTWARE\RENBENIA Sports Software Inc.\RENBENIA Volleyball DVD";
 
         [Fact]
         public void ShowsVersionCopyrightAndLicenceStateAndOkCloses()

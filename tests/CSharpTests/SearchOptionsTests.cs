@@ -20,12 +20,14 @@ namespace CSharpTests
         }
 
         [Fact]
-        public void CopyKeepsFilterAndCase()
+        public void CopyKeepsFilterCaseAndSizeLimits()
         {
-            var options = new SearchOptions { Filter = "*.txt", FilterIgnoreCase = false, FilesOnly = true };
+            var options = new SearchOptions { Filter = "*.txt", FilterIgnoreCase = false, FilesOnly = true, MinFileSize = 10, MaxFileSize = 100 };
             var copy = new SearchOptions(options);
             Assert.Equal("*.txt", copy.Filter);
             Assert.True(copy.FilesOnly);
+            Assert.Equal(10UL, copy.MinFileSize);
+            Assert.Equal(100UL, copy.MaxFileSize);
             Assert.False(copy.FilterMatches("A.TXT"));
 
             copy.Filter = "*.doc";

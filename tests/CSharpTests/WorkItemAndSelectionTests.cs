@@ -44,6 +44,7 @@ namespace CSharpTests
 
             protected override void CalculateAndUpdateSize(string p_Path, bool p_Subtract)
             {
+                if (Directory.Exists(p_Path)) { FolderCount++; return; }
                 Size += new FileInfo(p_Path).Length;
                 FileCount++;
             }
@@ -56,16 +57,20 @@ namespace CSharpTests
         [Fact]
         public void SelectionTotalsFollowCalculateSelectedFilesAndClear()
         {
-            using (var folder = new TempFolder("a.txt", "bb.txt"))
+            using (var folder = new TempFolder("a.txt", "bb.txt", "sub/"))
             {
                 var selection = new FileSelection { CalculateSelectedFiles = false };
                 selection.AddPathToSelection(Path.Combine(folder.Path, "a.txt"));
                 selection.AddPathToSelection(Path.Combine(folder.Path, "bb.txt"));
+                selection.AddPathToSelection(Path.Combine(folder.Path, "sub"));
                 Assert.Throws<InvalidOperationException>(() => selection.Size);
 
                 selection.CalculateSelectedFiles = true;
                 Assert.Equal(5 + 6, selection.Size);
                 Assert.Equal(2, selection.FileCount);
+                selection.CalculateSelectedFiles = false;
+                selection.CalculateSelectedFiles = true;
+                Assert.Equal(1, selection.FolderCount);
 
                 selection.Clear();
                 Assert.Empty(selection);

@@ -129,6 +129,12 @@ Public Class UserControlExplorerTests
             explorer.ChangeView(View.Details)
             Assert.Equal(View.Details, explorer.TheList.View)
             Assert.Equal(5, changes)
+
+            explorer.ChangeView(View.List)
+            Assert.Equal(View.List, explorer.TheList.View)
+            explorer.ChangeView(View.Details)
+            Assert.Equal(View.Details, explorer.TheList.View)
+            Assert.Equal({"viewDetails"}, views.Cast(Of ToolStripMenuItem)().Where(Function(i) i.Checked).Select(Function(i) i.Name))
         End Using
     End Sub
 

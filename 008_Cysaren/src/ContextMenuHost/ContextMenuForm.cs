@@ -29,7 +29,7 @@ namespace ContextMenuHost
                     case WindowMessage.WM_MEASUREITEM: // WM_MEASUREITEM
                     case WindowMessage.WM_MENUCHAR: // WM_MENUCHAR
                         if (contextMenu != null)
-                            contextMenu.HandleMenuMsg(m.Msg, m.WParam.ToInt32(), m.LParam.ToInt32());
+                            contextMenu.HandleMenuMsg(m.Msg, m.WParam, m.LParam);
                         break;
                     case WindowMessage.WM_MENUSELECT: // WM_MENUSELECT
                         break;

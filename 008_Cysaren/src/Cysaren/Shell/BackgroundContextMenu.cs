@@ -78,7 +78,7 @@ namespace Cysaren.Shell
       Insert.Enabled = Clipboard.ContainsFileDropList();
       InsertAsLink.Enabled = Insert.Enabled;
       foreach (ToolStripMenuItem cur in View.DropDownItems)
-        if(cur.Tag!=null)
+        if(cur.Tag!=null && ListView != null)
           switch (cur.Tag as String)
           {
             case c_ViewThumbnail:
@@ -88,7 +88,7 @@ namespace Cysaren.Shell
               ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.SmallIcon;
               break;
             case c_ViewBig:
-              ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.Tile;
+              ((ToolStripMenuItem)cur).Checked = ListView.View == (ShellBrowser.IsXpOrLater ? System.Windows.Forms.View.Tile : System.Windows.Forms.View.LargeIcon);
               break;
             case c_ViewList:
               ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.List;

@@ -117,6 +117,7 @@ namespace Cysaren.Shell
         m_CalculateSelectedFiles = value;
         Size = 0;
         FileCount = 0;
+        FolderCount = 0;
         if(!m_CalculateSelectedFiles) return;
         foreach(string dir in this)
           CalculateAndUpdateSize(dir, false);

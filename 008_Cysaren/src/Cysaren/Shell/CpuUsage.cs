@@ -53,7 +53,7 @@ namespace Cysaren.Shell
 		private const uint PROCESS_ALL_ACCESS = 0x001F0FFF;
 
 		private static readonly IntPtr INVALID_HANDLE_VALUE = new IntPtr(-1);
-		private static readonly IntPtr NULL_HANDLE = new IntPtr(-1);	// scheint gleich zu sein
+		private static readonly IntPtr NULL_HANDLE = IntPtr.Zero;
 
 		private short nIdlePercentage = 0;		// idle %
 		private DateTime refreshTime = DateTime.FromBinary(0);		// time of last calculation
@@ -92,7 +92,8 @@ namespace Cysaren.Shell
 								{
 									// get process times
 									hProcess = OpenProcess(PROCESS_ALL_ACCESS, false, processInfo.Height);
-									GetProcessTimes(hProcess, out times.RawCreationTime, out times.RawExitTime, out times.RawKernelTime, out times.RawUserTime);
+									if (!GetProcessTimes(hProcess, out times.RawCreationTime, out times.RawExitTime, out times.RawKernelTime, out times.RawUserTime))
+										continue;	// not readable: no times of its own to compare
 									times.ConvertTime();
 
 									// get from list

@@ -30,13 +30,13 @@ namespace Cysaren.Shell
 		NoGrouping          = 0x00100000,    // Are we allowed to change the grouping state using UI)
 		FullRowSelect       = 0x00200000,    // When reporting, allow selection to span the entire row
 		NoFilters           = 0x00400000,    // Never show the filter UI
-		NoColumnHeader      = 0x01000000,    // Don't show the column header (regardless of view mode)
-		NoHeaderInAllViews  = 0x02000000,    // Don't show a column header for any view mode (used when switching from one folder to another
-		ExtendedTiles       = 0x01000000,    // Tiles should be displayed with more columns
-		TriCheckSelect      = 0x02000000,    // If CHECKSELECT mode, then show half-checked in addition to checked/not
-		AutoCheckSelect     = 0x04000000,    // If CHECKSELECT mode, then automatically toggle checkmark state on parent when all children are in the same state
-		NoBrowserViewState  = 0x08000000,	// If BROWSERVIEW, then don't persist view state sent to IBrowserView::SetViewState, but do NOT change http://support.microsoft.com/default.aspx?scid=kb;en-us;834668
-		SubsetGrouops       = 0x10000000,    // Force subset grouping, used to emulate Whistler behavior on WinXP
+		NoColumnHeader      = 0x00800000,    // Don't show the column header (regardless of view mode)
+		NoHeaderInAllViews  = 0x01000000,    // Don't show a column header for any view mode (used when switching from one folder to another
+		ExtendedTiles       = 0x02000000,    // Tiles should be displayed with more columns
+		TriCheckSelect      = 0x04000000,    // If CHECKSELECT mode, then show half-checked in addition to checked/not
+		AutoCheckSelect     = 0x08000000,    // If CHECKSELECT mode, then automatically toggle checkmark state on parent when all children are in the same state
+		NoBrowserViewState  = 0x10000000,	// If BROWSERVIEW, then don't persist view state sent to IBrowserView::SetViewState, but do NOT change http://support.microsoft.com/default.aspx?scid=kb;en-us;834668
+		SubsetGrouops       = 0x20000000,    // Force subset grouping, used to emulate Whistler behavior on WinXP
 		UseSearchFolder     = 0x40000000,    // Use Search Folder FOLDERSETTINGS State (one-time use flag)
 		AllowRtlReading     = 0x80000000,    // Tell comctl32 to reading order is Rtl.
 	}

@@ -36,7 +36,7 @@ namespace Cysaren.Shell
             Int32 cch);
 
         [PreserveSig]
-        Int32 HandleMenuMsg(Int32 message, Int32 wParam, Int32 lParam);
+        Int32 HandleMenuMsg(Int32 message, IntPtr wParam, IntPtr lParam);
     }
 
     #endregion

@@ -128,8 +128,13 @@ namespace Cysaren.Shell
         [
 		PreserveSig
 		]
+		Int32 GetDefaultSearchGUID(ref Guid lpGUID);											// [out] Type: GUID*
+
+        [
+		PreserveSig
+		]
         Int32 EnumSearches(
-			IntPtr pEnum						// [out] Type : IEnumExtraSearch**
+			out IntPtr pEnum						// [out] Type : IEnumExtraSearch**
 		);
 
         [
@@ -137,13 +142,8 @@ namespace Cysaren.Shell
 		]
         Int32 GetDefaultColumn(
 			Int32 dwReserved,													// [in]  Type: DWORD
-			UInt32 pSort,												// [out] Type: ULONG*
+			out UInt32 pSort,												// [out] Type: ULONG*
 			ref UInt32 pDisplay);												// [out] Type: ULONG*
-
-        [
-		PreserveSig
-		]
-        void F3();
 
         [
 		PreserveSig
@@ -155,7 +155,7 @@ namespace Cysaren.Shell
         [
 		PreserveSig
 		]
-		Int32 GetDefaultSearchGUID(ref Guid lpGUID);											// [out] Type: GUID*
+        void F3();
 
         [
 		PreserveSig

@@ -103,6 +103,8 @@ namespace Cysaren.Shell
 			this.recursiveSearch = other.recursiveSearch;
 			this.creationInterval = other.creationInterval;
 			this.accessInterval = other.accessInterval;
+			this.maxFileSize = other.maxFileSize;
+			this.minFileSize = other.minFileSize;
 		}
 
 		public bool FilterMatches(string p_ObjectName)
