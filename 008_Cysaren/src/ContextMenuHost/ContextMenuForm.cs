@@ -24,20 +24,20 @@ namespace ContextMenuHost
             {
                 switch ((WindowMessage)m.Msg)
                 {
-                    case WindowMessage.WM_INITMENUPOPUP: // WM_INITMENUPOPUP
-                    case WindowMessage.WM_DRAWITEM: // WM_DRAWITEM
-                    case WindowMessage.WM_MEASUREITEM: // WM_MEASUREITEM
-                    case WindowMessage.WM_MENUCHAR: // WM_MENUCHAR
+                    case WindowMessage.WM_INITMENUPOPUP:
+                    case WindowMessage.WM_DRAWITEM:
+                    case WindowMessage.WM_MEASUREITEM:
+                    case WindowMessage.WM_MENUCHAR:
                         if (contextMenu != null)
                             contextMenu.HandleMenuMsg(m.Msg, m.WParam, m.LParam);
                         break;
-                    case WindowMessage.WM_MENUSELECT: // WM_MENUSELECT
+                    case WindowMessage.WM_MENUSELECT:
                         break;
                 }
             }
             finally
             {
-                if (m.Msg != 0x2b && m.Msg != 0x2c) // WM_DRAWITEM and WM_MEASUREITEM end here, all others go to the base
+                if ((WindowMessage)m.Msg != WindowMessage.WM_DRAWITEM && (WindowMessage)m.Msg != WindowMessage.WM_MEASUREITEM) // these two end here, all others go to the base
                     base.WndProc(ref m);
             }
         }

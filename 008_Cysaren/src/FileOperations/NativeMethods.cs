@@ -17,22 +17,22 @@ namespace FileOperations
 		/// <summary>The menu texts that the shell's string table holds under these numbers.</summary>
 		private static readonly Dictionary<ResourceText.ResultCode, string> s_MenuTexts = new Dictionary<ResourceText.ResultCode, string>
 		{
-			{ ResourceText.ResultCode.Denied, "View" },
-			{ ResourceText.ResultCode.Missing, "View" },
-			{ ResourceText.ResultCode.Conflict, "Thumbnails" },
-			{ ResourceText.ResultCode.Invalid, "Thumbnails" },
-			{ ResourceText.ResultCode.Timeout, "Thumbnails" },
-			{ ResourceText.ResultCode.Closed, "Icons" },
-			{ ResourceText.ResultCode.Expired, "Tiles" },
-			{ ResourceText.ResultCode.Locked, "List" },
-			{ ResourceText.ResultCode.Busy, "Details" },
-			{ ResourceText.ResultCode.Retry, "Refresh" },
-			{ ResourceText.ResultCode.Skipped, "Refresh" },
-			{ ResourceText.ResultCode.Unknown, "Paste" },
-			{ ResourceText.ResultCode.Partial, "Shortcut" },
-			{ ResourceText.ResultCode.Throttled, "New" },
-			{ ResourceText.ResultCode.Queued, "Folder" },
-			{ ResourceText.ResultCode.Flushed, "Properties" },
+			{ ResourceText.ResultCode.View, "View" },
+			{ ResourceText.ResultCode.ViewBeforeXp, "View" },
+			{ ResourceText.ResultCode.Thumbnails, "Thumbnails" },
+			{ ResourceText.ResultCode.ThumbnailsBeforeXp, "Thumbnails" },
+			{ ResourceText.ResultCode.ThumbnailsFallback, "Thumbnails" },
+			{ ResourceText.ResultCode.Icons, "Icons" },
+			{ ResourceText.ResultCode.Tiles, "Tiles" },
+			{ ResourceText.ResultCode.List, "List" },
+			{ ResourceText.ResultCode.Details, "Details" },
+			{ ResourceText.ResultCode.Refresh, "Refresh" },
+			{ ResourceText.ResultCode.RefreshBeforeXp, "Refresh" },
+			{ ResourceText.ResultCode.Paste, "Paste" },
+			{ ResourceText.ResultCode.Shortcut, "Shortcut" },
+			{ ResourceText.ResultCode.New, "New" },
+			{ ResourceText.ResultCode.Folder, "Folder" },
+			{ ResourceText.ResultCode.Properties, "Properties" },
 		};
 
 		/// <summary>Returns the menu text stored under the given number, or an empty string.</summary>

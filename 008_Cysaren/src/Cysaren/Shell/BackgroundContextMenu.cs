@@ -85,16 +85,16 @@ namespace Cysaren.Shell
               cur.Checked = ListView.Thumbnails;
               break;
             case c_ViewSmall:
-              ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.SmallIcon;
+              cur.Checked = ListView.View == System.Windows.Forms.View.SmallIcon;
               break;
             case c_ViewBig:
-              ((ToolStripMenuItem)cur).Checked = ListView.View == (ShellBrowser.IsXpOrLater ? System.Windows.Forms.View.Tile : System.Windows.Forms.View.LargeIcon);
+              cur.Checked = ListView.View == (ShellBrowser.IsXpOrLater ? System.Windows.Forms.View.Tile : System.Windows.Forms.View.LargeIcon);
               break;
             case c_ViewList:
-              ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.List;
+              cur.Checked = ListView.View == System.Windows.Forms.View.List;
               break;
             case c_ViewDetails:
-              ((ToolStripMenuItem)cur).Checked = ListView.View == System.Windows.Forms.View.Details;
+              cur.Checked = ListView.View == System.Windows.Forms.View.Details;
               break;
           }
       base.OnOpening(e);
@@ -151,22 +151,22 @@ namespace Cysaren.Shell
       {
         if(m_View == null)
         {
-          m_View = new ToolStripMenuItem {Text = FileOperations.NativeMethods.GetDefaultMenuItem((ResourceText.ResultCode)(ShellBrowser.IsXpOrLater ? 33585 : 33582))};
+          m_View = new ToolStripMenuItem {Text = FileOperations.NativeMethods.GetDefaultMenuItem(ShellBrowser.IsXpOrLater ? ResourceText.ResultCode.View : ResourceText.ResultCode.ViewBeforeXp)};
           ToolStripMenuItem tsiEntry;
-          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem((ResourceText.ResultCode)(ShellBrowser.IsXpOrLater ? 16384 : 4205))) {Tag = c_ViewThumbnail};
-          if (string.IsNullOrEmpty(tsiEntry.Text)) tsiEntry.Text = FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Timeout);
+          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ShellBrowser.IsXpOrLater ? ResourceText.ResultCode.Thumbnails : ResourceText.ResultCode.ThumbnailsBeforeXp)) {Tag = c_ViewThumbnail};
+          if (string.IsNullOrEmpty(tsiEntry.Text)) tsiEntry.Text = FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.ThumbnailsFallback);
           tsiEntry.Click += FNewView_Click;
           m_View.DropDownItems.Add(tsiEntry);
-          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Closed)) {Tag = c_ViewSmall};
+          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Icons)) {Tag = c_ViewSmall};
           tsiEntry.Click += FNewView_Click;
           m_View.DropDownItems.Add(tsiEntry);
-          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Expired)) {Tag = c_ViewBig};
+          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Tiles)) {Tag = c_ViewBig};
           tsiEntry.Click += FNewView_Click;
           m_View.DropDownItems.Add(tsiEntry);
-          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Locked)) {Tag = c_ViewList};
+          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.List)) {Tag = c_ViewList};
           tsiEntry.Click += FNewView_Click;
           m_View.DropDownItems.Add(tsiEntry);
-          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem((ResourceText.ResultCode)33580)) {Tag = c_ViewDetails};
+          tsiEntry = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Details)) {Tag = c_ViewDetails};
           tsiEntry.Click += FNewView_Click;
           m_View.DropDownItems.Add(tsiEntry);
         }
@@ -216,7 +216,7 @@ namespace Cysaren.Shell
       {
         if(m_ActualizeListView == null)
         {
-          m_ActualizeListView = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem((ResourceText.ResultCode)(ShellBrowser.IsXpOrLater ? 5268 : 5297)));
+          m_ActualizeListView = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ShellBrowser.IsXpOrLater ? ResourceText.ResultCode.Refresh : ResourceText.ResultCode.RefreshBeforeXp));
           m_ActualizeListView.Click += m_ActualizeListView_Click;
         }
         return m_ActualizeListView;
@@ -230,7 +230,7 @@ namespace Cysaren.Shell
       {
         if(m_Insert == null)
         {
-          m_Insert = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Unknown));
+          m_Insert = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Paste));
           m_Insert.Click += FOnPaste;
         }
         return m_Insert;
@@ -243,7 +243,7 @@ namespace Cysaren.Shell
       get
       {
         if(m_InsertAsLink == null)
-          m_InsertAsLink = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Unknown) + " " + FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Partial));
+          m_InsertAsLink = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Paste) + " " + FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Shortcut));
 
         return m_InsertAsLink;
       }
@@ -256,7 +256,7 @@ namespace Cysaren.Shell
       {
         if(m_NewFolder == null)
         {
-          m_NewFolder = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Queued));
+          m_NewFolder = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Folder));
           m_NewFolder.Click += m_NewFolder_Click;
         }
         return m_NewFolder;
@@ -270,7 +270,7 @@ namespace Cysaren.Shell
       {
         if(m_NewFileFolder == null)
         {
-          m_NewFileFolder = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem((ResourceText.ResultCode)30315));
+          m_NewFileFolder = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.New));
           m_NewFileFolder.DropDownItems.Add(NewFolder);
           m_NewFileFolder.DropDownOpening += m_NewFileFolder_DropDownOpening;
         }
@@ -292,7 +292,7 @@ namespace Cysaren.Shell
       {
         if(m_Properties == null)
         {
-          m_Properties = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Flushed));
+          m_Properties = new ToolStripMenuItem(FileOperations.NativeMethods.GetDefaultMenuItem(ResourceText.ResultCode.Properties));
           m_Properties.Click += m_Properties_Click;
         }
         return m_Properties;
