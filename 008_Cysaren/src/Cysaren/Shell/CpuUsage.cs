@@ -47,7 +47,7 @@ namespace Cysaren.Shell
 
 		#endregion
 
-		private const int UPDATE_INTERVALL = 500;		// calculation time duration
+		private const int UPDATE_INTERVAL = 500;		// calculation time duration
 
 		private const uint TH32CS_SNAPPROCESS = 0x00000002;
 		private const uint PROCESS_ALL_ACCESS = 0x001F0FFF;
@@ -68,7 +68,7 @@ namespace Cysaren.Shell
 			if (Interlocked.Increment(ref nThreadSemaphore) == 1)
 			{
 				// calculate only if time elapsed (cache)
-				if ((DateTime.Now - refreshTime).TotalMilliseconds > UPDATE_INTERVALL)
+				if ((DateTime.Now - refreshTime).TotalMilliseconds > UPDATE_INTERVAL)
 				{
 					// every run samples: a process seen for the first time is only recorded, later runs compute
 					{
@@ -76,13 +76,13 @@ namespace Cysaren.Shell
 						ProcessTimes times = new ProcessTimes();
 						IntPtr hProcess = NULL_HANDLE, snapshotHandle;
 						ProcessTimeSample data;
-						int nSystemIdlePercentage = 0;
+						int nSystemCpuPercentage = 0;
 
 						// get process list
 						snapshotHandle = CreateToolhelp32Snapshot(TH32CS_SNAPPROCESS, 0);
 						if (snapshotHandle != INVALID_HANDLE_VALUE)
 						{
-							processInfo.Flags = (uint) (288 + (2 * IntPtr.Size));
+							processInfo.Size = (uint) (288 + (2 * IntPtr.Size));
 							pidList.Clear();
 
 							// iterate
@@ -91,25 +91,25 @@ namespace Cysaren.Shell
 								try
 								{
 									// get process times
-									hProcess = OpenProcess(PROCESS_ALL_ACCESS, false, processInfo.Height);
+									hProcess = OpenProcess(PROCESS_ALL_ACCESS, false, processInfo.ProcessId);
 									if (!GetProcessTimes(hProcess, out times.RawCreationTime, out times.RawExitTime, out times.RawKernelTime, out times.RawUserTime))
 										continue;	// not readable: no times of its own to compare
 									times.ConvertTime();
 
 									// get from list
-									data = GetProcessData(processInfo.Height);
-									pidList.Add(processInfo.Height);		// erstmal alle, zum entfernen spaeter
+									data = GetProcessData(processInfo.ProcessId);
+									pidList.Add(processInfo.ProcessId);		// erstmal alle, zum entfernen spaeter
 
 									if (data == null)
 									{
 										// neu
-										data = new ProcessTimeSample(processInfo.Height, processInfo.Label, times.UserTime.Ticks, times.KernelTime.Ticks);
+										data = new ProcessTimeSample(processInfo.ProcessId, processInfo.ExeFile, times.UserTime.Ticks, times.KernelTime.Ticks);
 										procData.Add(data);
 									}
 									else
 									{
 										// berechnen
-										nSystemIdlePercentage += data.ComputeCpuPercent(times.UserTime.Ticks, times.KernelTime.Ticks);
+										nSystemCpuPercentage += data.ComputeCpuPercent(times.UserTime.Ticks, times.KernelTime.Ticks);
 									}
 								}
 								finally
@@ -144,7 +144,7 @@ namespace Cysaren.Shell
 							}
 
 							// idle %
-							nIdlePercentage = (short) (100 - nSystemIdlePercentage);
+							nIdlePercentage = (short) (100 - nSystemCpuPercentage);
 							if (nIdlePercentage < 0)
 								nIdlePercentage = 0;
 						}

@@ -5,12 +5,12 @@ namespace App.Interop.FileFind
 {
 	#region FileFindData
 	#pragma warning disable 1591
-	/// <summary>One entry of a process snapshot: Flags holds the size of the structure, Height the process id, Label the exe name.</summary>
+	/// <summary>One entry of a process snapshot.</summary>
 	[StructLayout(LayoutKind.Sequential, CharSet = CharSet.Ansi)]
 	internal struct FileFindData {
-		public uint Flags;
+		public uint Size;
 		public uint Usage;
-		public uint Height;
+		public uint ProcessId;
 		public IntPtr HeapId;
 		public uint ModuleId;
 		public uint Threads;
@@ -18,7 +18,7 @@ namespace App.Interop.FileFind
 		public int Priority;
 		public uint Options;
 		[MarshalAs(UnmanagedType.ByValTStr, SizeConst = 260)]
-		public string Label;
+		public string ExeFile;
 	}
 	#pragma warning restore
 	#endregion
