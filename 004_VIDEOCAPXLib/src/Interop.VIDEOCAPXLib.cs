@@ -1,7 +1,7 @@
 namespace VIDEOCAPXLib {
     
     
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(4112)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden | System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable)]
     [System.Runtime.InteropServices.InterfaceTypeAttribute(System.Runtime.InteropServices.ComInterfaceType.InterfaceIsIDispatch)]
     [System.Runtime.InteropServices.GuidAttribute("912FB005-DD9A-11D3-BD8D-DAAFCB8D9378")]
     [System.Runtime.InteropServices.ComImportAttribute()]

@@ -5,8 +5,8 @@ namespace VIDEOCAPXLib
     using System.Runtime.InteropServices;
     using System.Runtime.InteropServices.ComTypes;
 
-    [ClassInterface((short) 0), ComSourceInterfaces("VIDEOCAPXLib._DVideoCapXEvents\0\0"), Guid("912FB007-DD9A-11D3-BD8D-DAAFCB8D9378"),
-        TypeLibType((short) 38), ComImport]
+    [ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("VIDEOCAPXLib._DVideoCapXEvents\0\0"), Guid("912FB007-DD9A-11D3-BD8D-DAAFCB8D9378"),
+        TypeLibType(TypeLibTypeFlags.FCanCreate | TypeLibTypeFlags.FLicensed | TypeLibTypeFlags.FControl), ComImport]
     public class VideoCapXClass : _DVideoCapX, VideoCapX, _DVideoCapXEvents_Event
     {
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall), DispId(100)]
