@@ -130,12 +130,12 @@ Module Module1
     Public Function InstallRenbenia() As Integer
         Dim p As New Process()
         Dim s2 As New System.Diagnostics.ProcessStartInfo()
-        Dim AC3FilterLocation As String
+        Dim RenbeniaLocation As String
 
         ' An .msi file is not an executable; it starts through its shell association because
         ' UseShellExecute defaults to True here.
-        AC3FilterLocation = Application.StartupPath & "\RENBENIA Volleyball DVD Installer.msi"
-        s2.FileName = AC3FilterLocation
+        RenbeniaLocation = Application.StartupPath & "\RENBENIA Volleyball DVD Installer.msi"
+        s2.FileName = RenbeniaLocation
         s2.Arguments = "/norestart"
 
         p.StartInfo = s2
@@ -150,15 +150,14 @@ Module Module1
         Dim key As String
         Dim rk, rk0 As RegistryKey
         Dim subkey As String
-        Dim len As Integer
+        Dim i As Integer
         Dim subKeys() As String
         Dim display As String
-        Dim size As Integer
         key = "SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall"
         rk = Registry.LocalMachine.OpenSubKey(key, False)
         subKeys = rk.GetSubKeyNames()
-        For len = 0 To subKeys.Length - 1
-            rk0 = rk.OpenSubKey(subKeys(len), False)
+        For i = 0 To subKeys.Length - 1
+            rk0 = rk.OpenSubKey(subKeys(i), False)
             ' The "" default makes entries without a DisplayName never match.
             display = rk0.GetValue("DisplayName", "")
             If display = "RENBENIA Volleyball DVD" Then
@@ -188,7 +187,7 @@ Module Module1
 
             End If
             rk0.Close()
-        Next len
+        Next i
         rk.Close()
         ' 0 means no previous version was found.
         Return 0
@@ -225,25 +224,25 @@ Module Module1
     End Function
     Public Function SearchForPreviousVersion() As Integer
 
-        Dim key4 As String = "SOFTWARE\RENBENIA Sports Software Inc.\" & "RENBENIA Volleyball DVD\"
-        Dim rk4 As RegistryKey = Registry.CurrentUser.OpenSubKey(key4, False)
+        Dim key As String = "SOFTWARE\RENBENIA Sports Software Inc.\" & "RENBENIA Volleyball DVD\"
+        Dim rk As RegistryKey = Registry.CurrentUser.OpenSubKey(key, False)
         Dim version As String
 
         ' Without the key, no earlier version was recorded for this user.
-        If IsNothing(rk4) Then
+        If IsNothing(rk) Then
             Return 0
         End If
-        version = rk4.GetValue("Current Version", "")
+        version = rk.GetValue("Current Version", "")
         ' Only the first three characters are compared: "2.2.5" gives 2.2 and triggers the
         ' warning, and "2.10" gives 2.1 and also triggers it.
         If Not version = "" AndAlso version.Length > 3 Then
-            Dim ver3 As Object
-            ver3 = version.Substring(0, 3)
-            Dim number1 As New System.Globalization.NumberFormatInfo()
+            Dim prefix As String
+            prefix = version.Substring(0, 3)
+            Dim numberFormat As New System.Globalization.NumberFormatInfo()
             ' A fixed "." separator keeps the parse from depending on the machine's culture.
-            number1.NumberDecimalSeparator = "."
+            numberFormat.NumberDecimalSeparator = "."
             ' A prefix that is not numeric throws FormatException to the caller.
-            If Convert.ToDouble(ver3, number1) < 2.3 Then
+            If Convert.ToDouble(prefix, numberFormat) < 2.3 Then
                 System.Windows.Forms.MessageBox.Show("ATTENTION!" & vbCr & vbCr & _
                 "The version you are upgrading to will require that you contact Renbenia Sports to update your licensing information." & vbCr & _
                 "Renbenia will operate in Demo Mode for the next 30 days, if you do not contact Renbenia Sports before the 30 day expiry you will be unable to use the software." & vbCr & vbCr & _
