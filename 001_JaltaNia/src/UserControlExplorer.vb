@@ -189,7 +189,7 @@ Public Class UserControlExplorer
             ' every column gets 20 extra.
             If Me._ShellListView.Columns(0).Width > Me._ShellListView.Width - 100 Then
                 Me._ShellListView.Columns(0).Width = Me._ShellListView.Width - 100
-                Me._ShellListView.Columns(1).Width() = 70
+                Me._ShellListView.Columns(1).Width = 70
             Else
                 For i = 0 To Me._ShellListView.Columns.Count - 1 Step 1
                     Me._ShellListView.Columns(i).Width = Me._ShellListView.Columns(i).Width + 20

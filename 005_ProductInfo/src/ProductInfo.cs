@@ -346,7 +346,7 @@ namespace ProductInfo
 			{
 				Process.Start("mailto:support@vendor.example");
 			}
-			catch (Exception exp)
+			catch (Exception)
 			{
 			}
 		}
@@ -355,11 +355,10 @@ namespace ProductInfo
         {
             lblCopy.Text = "Copyright " + Conversions.ToString(Strings.Chr(169)) + " 2004 - Present RENBENIA Sports Software Inc. All rights reserved.";
             lblCopyRight.Text = "Warning: This computer program is protected by copyright law and international treaties. Unauthorized reproduction or distribution of this program or any portion of it, may result in severe civil and criminal penalties, and will be prosecuted to the maximum extend possible under the law.";
-            Label _with1 = lblVersion;
             object objParam;
-            objParam = _with1.Text;
+            objParam = lblVersion.Text;
             ReadRegistrySettingToCurrentUser("Current Version", ref objParam);
-            _with1.Text = Conversions.ToString(objParam);
+            lblVersion.Text = Conversions.ToString(objParam);
             ArrayList _result = CopyProtection.Authorizer.CheckAuthorization();
             if (Operators.ConditionalCompareObjectEqual(_result[0], "FAIL", false))
             {
@@ -409,7 +408,7 @@ namespace ProductInfo
 
             }
 
-            catch (Exception ex)
+            catch (Exception)
             {
                 return false;
             }
